@@ -4,7 +4,7 @@ Public Class ActivationForm
 
         ' Activate returns Nothing for a rejected key, otherwise a URL for the hidden 10x10
         ' browser to open.
-        Dim OutputMessage As String = Activate(TextBox.Text)
+        Dim OutputMessage As String = MainModule.Activate(TextBox.Text)
 
         If IsNothing(OutputMessage) Then
 

@@ -141,7 +141,7 @@ Public Class CountryForm
         Try
             ' The channel list is loaded before it is shown, and this form is hidden last. If
             ' either earlier step throws, the exception is dropped and this screen stays up.
-            ChannelForm.UseCountry(CountryArray.Item(CountryNumber))
+            ChannelForm.UseCountry(CountryArray(CountryNumber))
             ChannelForm.Show()
             Me.Hide()
         Catch ex As Exception
@@ -226,7 +226,7 @@ Public Class CountryForm
 
         For CountryNumber = 1 To 10
             ' UpdateCountry runs for each country before that country's images are loaded.
-            Call UpdateCountry(CountryArray.Item(CountryNumber))
+            Call UpdateCountry(CountryArray(CountryNumber))
 
             '
             ' build pic files

@@ -120,12 +120,12 @@ Public Class MainForm
             BackgroundPictureBox.Image = LoadBitmap(ImagesDirectoryPath & "Background.jpg")
             ExitPictureBox.Image = ExitButtonUpImage
             NextPictureBox.Image = NextButtonUpImage
-            BackgroundPictureBox.Width = Me.Width
-            BackgroundPictureBox.Height = Me.Height
-            ' The buttons stay pinned to the bottom corners; with the designer's 240 by 294 form,
-            ' Next lands at (160, 234).
-            ExitPictureBox.Location = New Point(0, Me.Height - ExitPictureBox.Height)
-            NextPictureBox.Location = New Point(Me.Width - NextPictureBox.Width, Me.Height - NextPictureBox.Height)
+            BackgroundPictureBox.Width = Me.ClientSize.Width
+            BackgroundPictureBox.Height = Me.ClientSize.Height
+            ' The buttons stay pinned to the bottom corners of the client area, below which the
+            ' menu lies; with the designer's 240 by 294 client area, Next lands at (160, 234).
+            ExitPictureBox.Location = New Point(0, Me.ClientSize.Height - ExitPictureBox.Height)
+            NextPictureBox.Location = New Point(Me.ClientSize.Width - NextPictureBox.Width, Me.ClientSize.Height - NextPictureBox.Height)
         End If
     End Sub
 
@@ -192,9 +192,9 @@ Public Class MainForm
     '   ADDED FOR CONFIG CHECK
     '
     Public Sub Start()
-        ' An interval of zero lets the activation and configuration check run from the message
-        ' loop once Load has returned, rather than inside Load itself.
-        Timer.Interval = 0
+        ' A one millisecond interval lets the activation and configuration check run from the
+        ' message loop once Load has returned, rather than inside Load itself.
+        Timer.Interval = 1
         Timer.Enabled = True
     End Sub
 

@@ -439,7 +439,7 @@ Module MainModule
 
         Dim Bitmap As Bitmap = Nothing
         Try
-            Bitmap = New Bitmap(Filepath)
+            Bitmap = New Bitmap(Filepath.Replace("\", Path.DirectorySeparatorChar))
         Catch ex As Exception
             MsgBox("Bitmap: " & Filepath & " could not be created")
             GoTo Delete

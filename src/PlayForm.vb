@@ -22,7 +22,7 @@ Public Class PlayForm
         ' not reapplied when the new one starts playing.
         FullScreen = False
 
-        StartTimer.Interval = 0
+        StartTimer.Interval = 1
         StartTimer.Enabled = True
 
     End Sub
