@@ -33,9 +33,7 @@ Public Class BrowseTests
         Release(Countries.PictureBox7)
         Assert.Same(UpImage, Countries.PictureBox7.Image)
 
-        Tap(Countries.BackPictureBox)
-        Assert.True(Start.Visible)
-        Assert.False(Countries.Visible)
+        GoBack(Countries, Start)
     End Sub
 
     <Fact>
@@ -48,9 +46,7 @@ Public Class BrowseTests
             Assert.True(File.Exists(LocalPath(ContentDirectoryPath & "04." & String.Format("{0:d2}", Number) & ".ButtonUp.jpg.ts")))
         Next
 
-        Tap(Channels.BackPictureBox)
-        Assert.True(Forms.CountryForm.Visible)
-        Assert.False(Channels.Visible)
+        GoBack(Channels, Forms.CountryForm)
     End Sub
 
     <Fact>
@@ -69,10 +65,8 @@ Public Class BrowseTests
         Tap(Player.FullscreenPictureBox)
         Assert.True(Player.AxWindowsMediaPlayer.fullScreen)
 
-        Tap(Player.BackPictureBox)
+        GoBack(Player, Forms.ChannelForm)
         Assert.Equal("Stopped", Player.AxWindowsMediaPlayer.status)
-        Assert.True(Forms.ChannelForm.Visible)
-        Assert.False(Player.Visible)
     End Sub
 
     <Fact>

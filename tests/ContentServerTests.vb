@@ -14,9 +14,7 @@ Public Class ContentServerTests
 
         Dim Activation As ActivationForm = Forms.ActivationForm
         Activation.Show()
-        Tap(Activation.BackPictureBox)
-        Assert.True(Forms.MainForm.Visible)
-        Assert.False(Activation.Visible)
+        GoBack(Activation, Forms.MainForm)
     End Sub
 
     <Fact>

@@ -25,6 +25,13 @@ Module Screens
         Raise(Control, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
     End Sub
 
+    ' Taps the screen's Back button and checks that it leads to the screen given.
+    Sub GoBack(ByVal Screen As Form, ByVal Previous As Form)
+        Tap(Screen.Controls("BackPictureBox"))
+        Assert.True(Previous.Visible)
+        Assert.False(Screen.Visible)
+    End Sub
+
     ' Runs the message loop until the condition holds, ten seconds at most.
     Function Pump(ByVal Condition As Func(Of Boolean)) As Boolean
         Dim Deadline As Date = Now.AddSeconds(10)

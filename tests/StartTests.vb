@@ -29,9 +29,7 @@ Public Class StartTests
             Assert.NotNull(CType(Screen.Controls("BackgroundPictureBox"), PictureBox).Image)
             If Screen.Controls.ContainsKey("TextBox") Then Assert.NotEmpty(Screen.Controls("TextBox").Text)
 
-            Tap(Screen.Controls("BackPictureBox"))
-            Assert.True(Start.Visible)
-            Assert.False(Screen.Visible)
+            GoBack(Screen, Start)
         Next
     End Sub
 

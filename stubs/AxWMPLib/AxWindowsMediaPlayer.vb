@@ -1,6 +1,5 @@
 ' Stand-in for the Windows Media Player ActiveX control (AxWMPLib), which can't be had here.
 ' It plays nothing: it keeps the address it is given and reports the status a player would.
-Imports System.Windows.Forms
 
 Public Class AxWindowsMediaPlayer
     Inherits Control
