@@ -67,11 +67,13 @@ Public Class AboutForm
 
         ' Both button states are reloaded so a later press shows artwork for the current
         ' orientation.
+        Dim OldImages() As Image = {BackButtonUpImage, BackButtonDownImage, BackgroundPictureBox.Image}
         BackButtonUpImage = LoadBitmap(ImageFilePath & "BackButtonUp.jpg")
         BackButtonDownImage = LoadBitmap(ImageFilePath & "BackButtonDown.jpg")
 
         Me.BackgroundPictureBox.Image = LoadBitmap(ImageFilePath & "Background.jpg")
         Me.BackPictureBox.Image = BackButtonUpImage
+        DisposeImages(OldImages)
 
         BackgroundPictureBox.Width = Me.Width
         BackgroundPictureBox.Height = Me.Height

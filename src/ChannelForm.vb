@@ -322,12 +322,15 @@ Public Class ChannelForm
 
         '//Resize logo image
         ArtworkPath = ArtworkDirectoryPath & "Grid\Grid."
+        Dim OldImages() As Image = {LogoPictureBox.Image}
         ' The logo takes the strip the grid leaves: 80x240 on the left in landscape, 240x80 on top
         ' in portrait. The artwork file is picked by orientation only and stretched to fit.
         If Me.Width > Me.Height Then
 
             ArtworkPath &= "320X240."
             LogoPictureBox.Image = LoadBitmap(ArtworkPath & "Logo.jpg")
+            DisposeImages(OldImages)
+            LogoPictureBox.Show()
             LogoPictureBox.Width = Me.Width - Me.Height
             LogoPictureBox.Height = Me.Height
 
@@ -335,6 +338,8 @@ Public Class ChannelForm
 
             ArtworkPath &= "240X320."
             LogoPictureBox.Image = LoadBitmap(ArtworkPath & "Logo.jpg")
+            DisposeImages(OldImages)
+            LogoPictureBox.Show()
             LogoPictureBox.Width = Me.Width
             LogoPictureBox.Height = Me.Height - Me.Width
 
@@ -401,6 +406,7 @@ Public Class ChannelForm
             End Select
 
             '//Save images for later use
+            DisposeImages({UpImageArray(ch), DownImageArray(ch)})
             UpImageArray(ch) = UpImage
             DownImageArray(ch) = DownImage
 

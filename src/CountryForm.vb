@@ -140,11 +140,12 @@ Public Class CountryForm
         ButtonSoundPlay()
         Try
             ' The channel list is loaded before it is shown, and this form is hidden last. If
-            ' either earlier step throws, the exception is dropped and this screen stays up.
+            ' either earlier step throws, its message is shown and this screen stays up.
             ChannelForm.UseCountry(CountryArray(CountryNumber))
             ChannelForm.Show()
             Me.Hide()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -365,17 +366,22 @@ Public Class CountryForm
 
         ' Logo
         Filename = ArtworkDirectoryPath & "Grid\" & "Grid" & "."
+        Dim OldImages() As Image = {LogoPictureBox.Image}
         ' Landscape fills the strip left of the grid, for example 80 by 240 on 320 by 240.
         ' Portrait fills the strip above it. Only the size changes, so the logo keeps its designer
         ' position at 0,0, which is where both strips start.
         If Me.Width > Me.Height Then
             Filename = Filename & "320X240" & "."
             LogoPictureBox.Image = LoadBitmap(Filename & "Logo.jpg")
+            DisposeImages(OldImages)
+            LogoPictureBox.Show()
             LogoPictureBox.Width = CInt(Me.Width - Me.Height)
             LogoPictureBox.Height = CInt(Me.Height)
         ElseIf Me.Height > Me.Width Then
             Filename = Filename & "240X320" & "."
             LogoPictureBox.Image = LoadBitmap(Filename & "Logo.jpg")
+            DisposeImages(OldImages)
+            LogoPictureBox.Show()
             LogoPictureBox.Width = CInt(Me.Width)
             LogoPictureBox.Height = CInt(Me.Height - Me.Width)
         Else

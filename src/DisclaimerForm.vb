@@ -55,11 +55,13 @@ Public Class DisclaimerForm
             TextBox.Height = Me.Height - BackPictureBox.Height
         End If
         ArtworkPath += "."
+        Dim OldImages() As Image = {BackButtonUpImage, BackButtonDownImage, BackgroundPictureBox.Image}
         BackButtonUpImage = LoadBitmap(ArtworkPath + "BackButtonUp.jpg")
         BackButtonDownImage = LoadBitmap(ArtworkPath + "BackButtonDown.jpg")
         BackgroundPictureBox.Image = LoadBitmap(ArtworkPath + "Background.jpg")
 
         BackPictureBox.Image = BackButtonUpImage
+        DisposeImages(OldImages)
         BackgroundPictureBox.Width = Me.Width
         BackgroundPictureBox.Height = Me.Height
         BackPictureBox.Location = New Point(Me.Width - BackPictureBox.Width, Me.Height - BackPictureBox.Height)

@@ -113,6 +113,7 @@ Public Class MainForm
             ' "Start\Start.320X240.ExitButtonUp.jpg".
             ImagesDirectoryPath = ImagesDirectoryPath & "."
             ' Resize buttonsimages
+            Dim OldImages() As Image = {ExitButtonUpImage, ExitButtonDownImage, NextButtonUpImage, NextButtonDownImage, BackgroundPictureBox.Image}
             ExitButtonUpImage = LoadBitmap(ImagesDirectoryPath & "ExitButtonUp.jpg")
             ExitButtonDownImage = LoadBitmap(ImagesDirectoryPath & "ExitButtonDown.jpg")
             NextButtonUpImage = LoadBitmap(ImagesDirectoryPath & "NextButtonUp.jpg")
@@ -120,6 +121,7 @@ Public Class MainForm
             BackgroundPictureBox.Image = LoadBitmap(ImagesDirectoryPath & "Background.jpg")
             ExitPictureBox.Image = ExitButtonUpImage
             NextPictureBox.Image = NextButtonUpImage
+            DisposeImages(OldImages)
             BackgroundPictureBox.Width = Me.ClientSize.Width
             BackgroundPictureBox.Height = Me.ClientSize.Height
             ' The buttons stay pinned to the bottom corners of the client area, below which the
@@ -151,7 +153,7 @@ Public Class MainForm
                     Application.Exit()
                 End If
             Case 2
-                Dim buttonValue As MsgBoxResult = MsgBox("No internet connection ! Please make sure you have WiFi or 3G on.", MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Critical + MsgBoxStyle.Question)
+                Dim buttonValue As MsgBoxResult = MsgBox("No internet connection ! Please make sure you have WiFi or 3G on.", MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Critical)
                 Select Case buttonValue
                     Case MsgBoxResult.Retry
                         Timer.Enabled = True

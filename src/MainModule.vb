@@ -35,7 +35,7 @@ Module MainModule
         Dim FileStream As Stream
         Dim FileStreamReader As StreamReader
         Dim HttpWebRequest As WebRequest
-        Dim HttpWebResponse As HttpWebResponse
+        Dim HttpWebResponse As HttpWebResponse = Nothing
 
         If IsNothing(Channel.Url) Then
 
@@ -57,7 +57,8 @@ Module MainModule
                 FileStream.Close()
                 HttpWebResponse.Close()
 
-            Catch Ex As Exception
+            Finally
+                If Not IsNothing(HttpWebResponse) Then HttpWebResponse.Close()
             End Try
         End If
 
@@ -107,31 +108,32 @@ Module MainModule
             Try
                 Dim HttpWebRequest As WebRequest = WebRequest.Create(URL)
                 HttpWebRequest.Credentials = CredentialCache.DefaultCredentials
-                Dim HttpWebResponse As HttpWebResponse = DirectCast(HttpWebRequest.GetResponse(), HttpWebResponse)
-                InternetStatus = HttpWebResponse.StatusDescription
+                Using HttpWebResponse As HttpWebResponse = DirectCast(HttpWebRequest.GetResponse(), HttpWebResponse)
+                    InternetStatus = HttpWebResponse.StatusDescription
 
-                If Not CDate(LastModifiedDate) = Nothing Or CDate(HttpWebResponse.LastModified) > CDate(FileTimeStamp.StampDate) Then
+                    If Not CDate(LastModifiedDate) = Nothing Or CDate(HttpWebResponse.LastModified) > CDate(FileTimeStamp.StampDate) Then
 
-                    Dim FileStream As Stream = HttpWebResponse.GetResponseStream()
-                    Dim StreamReader As FileStream = FileInfo.Create
-                    Const ChunkSize As Integer = 1024
-                    Dim Buffer(ChunkSize) As Byte
-                    Do
-                        Dim ByteCount As Integer = FileStream.Read(Buffer, 0, ChunkSize)
-                        If ByteCount = 0 Then Exit Do
-                        StreamReader.Write(Buffer, 0, ByteCount)
-                        Application.DoEvents()
-                    Loop
-                    StreamReader.Close()
-                    FileStream.Close()
-                    If CDate(LastModifiedDate) <> Nothing Then
-                        FileTimeStamp.Modify(LastModifiedDate)
-                    Else
-                        FileTimeStamp.Modify(HttpWebResponse.LastModified)
+                        Using FileStream As Stream = HttpWebResponse.GetResponseStream(), StreamReader As FileStream = FileInfo.Create
+                            Const ChunkSize As Integer = 1024
+                            Dim Buffer(ChunkSize) As Byte
+                            Do
+                                Dim ByteCount As Integer = FileStream.Read(Buffer, 0, ChunkSize)
+                                If ByteCount = 0 Then Exit Do
+                                StreamReader.Write(Buffer, 0, ByteCount)
+                                Application.DoEvents()
+                            Loop
+                            StreamReader.Close()
+                            FileStream.Close()
+                        End Using
+                        If CDate(LastModifiedDate) <> Nothing Then
+                            FileTimeStamp.Modify(LastModifiedDate)
+                        Else
+                            FileTimeStamp.Modify(HttpWebResponse.LastModified)
+                        End If
+
                     End If
-
-                End If
-                HttpWebResponse.Close()
+                    HttpWebResponse.Close()
+                End Using
 
             Catch ex As Exception
 
@@ -239,7 +241,7 @@ Module MainModule
         Dim ChannelNumber As Integer
 
         Dim ContentPath As String
-        Dim StreamReader As StreamReader
+        Dim StreamReader As StreamReader = Nothing
         Dim XmlTextReader As XmlTextReader
         Dim InitializationCount As Integer
 
@@ -306,6 +308,7 @@ Module MainModule
                 Return True
 
             Catch ex As Exception
+                If Not IsNothing(StreamReader) Then StreamReader.Close()
                 If File.Exists(ContentPath) Then File.Delete(ContentPath)
             End Try
             If InitializationCount = 0 Then
@@ -435,6 +438,12 @@ Module MainModule
         Return Result
 
     End Function
+    ' Disposes the images that a form has just replaced with newly loaded ones.
+    Public Sub DisposeImages(ByVal Images() As Image)
+        For Each Image As Image In Images
+            If Not IsNothing(Image) Then Image.Dispose()
+        Next
+    End Sub
     Public Function LoadBitmap(ByVal Filepath As String) As Bitmap
 
         Dim Bitmap As Bitmap = Nothing

@@ -46,11 +46,13 @@ Public Class ManualForm
         End If
         Filepath &= "."
 
+        Dim OldImages() As System.Drawing.Image = {BackButtonUpImage, BackButtonDownImage, BackgroundPictureBox.Image}
         BackButtonUpImage = LoadBitmap(Filepath & "BackButtonUp.jpg")
         BackButtonDownImage = LoadBitmap(Filepath & "BackButtonDown.jpg")
         BackgroundPictureBox.Image = LoadBitmap(Filepath & "Background.jpg")
 
         BackPictureBox.Image = BackButtonUpImage
+        DisposeImages(OldImages)
 
         BackgroundPictureBox.Width = CType(Me.Width, Integer)
         BackgroundPictureBox.Height = CType(Me.Height, Integer)

@@ -157,6 +157,7 @@ Public Class PlayForm
         ' This yields names such as "Play.320X240.Background.jpg".
         ImageBasePath &= "."
 
+        Dim OldImages() As Image = {BackgroundPictureBox.Image, BackButtonUpImage, BackButtonDownImage, FullscreenButtonUpImage, FullscreenButtonDownImage}
         BackgroundPictureBox.Image = LoadBitmap(ImageBasePath & "Background.jpg")
 
         BackButtonUpImage = LoadBitmap(ImageBasePath & "BackButtonUp.jpg")
@@ -167,6 +168,7 @@ Public Class PlayForm
         FullscreenButtonUpImage = LoadBitmap(ImageBasePath & "FullscreenButtonUp.jpg")
         FullscreenButtonDownImage = LoadBitmap(ImageBasePath & "FullscreenButtonDown.jpg")
         FullscreenPictureBox.Image = FullscreenButtonUpImage
+        DisposeImages(OldImages)
 
     End Sub
 

@@ -29,8 +29,14 @@ Public Class ContentServerTests
         Assert.Equal(9, Channel.Number)
         Assert.Equal(10, Channel.CountryNumber)
 
+        ' A guide cut short is let go of before it is deleted.
         ClearContent()
+        File.WriteAllText(LocalPath(ContentDirectoryPath & "Content.xml"), "<content><country>")
+        Dim OpenFiles As Func(Of Integer) = Function() Directory.GetFileSystemEntries("/proc/self/fd").Length
+        Dim Before As Integer = OpenFiles()
         WithoutServer(Sub() Assert.Equal(False, Initialize()))
+        Assert.Equal(Before, OpenFiles())
+        Assert.False(File.Exists(LocalPath(ContentDirectoryPath & "Content.xml")))
     End Sub
 
     <Fact>
@@ -48,6 +54,11 @@ Public Class ContentServerTests
             Assert.Equal("cached", File.ReadAllText(LocalPath(FilePath)))
         Next
         UpdateFile(URL, FilePath, Stamp.AddDays(1))
+        Assert.Equal("mms://stream.tv-content.example/live/01.01", File.ReadAllText(LocalPath(FilePath)))
+
+        ' A download that breaks off leaves the file free for the next one to mend.
+        WithDroppingServer(Sub() UpdateFile(URL, FilePath, Stamp.AddDays(2)))
+        UpdateFile(URL, FilePath, Stamp.AddDays(2))
         Assert.Equal("mms://stream.tv-content.example/live/01.01", File.ReadAllText(LocalPath(FilePath)))
     End Sub
 

@@ -55,8 +55,33 @@ Module Screens
 
     ' Runs the action with the content server out of reach.
     Sub WithoutServer(ByVal Action As Action)
+        Through("http://127.0.0.1:9", Action)
+    End Sub
+
+    ' Runs the action with a content server whose connection drops partway through its reply.
+    Sub WithDroppingServer(ByVal Action As Action)
+        Dim Listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        Listener.Start()
+        Listener.AcceptTcpClientAsync().ContinueWith(
+            Sub(Accepted)
+                Using Client As Sockets.TcpClient = Accepted.Result
+                    Dim Stream As Stream = Client.GetStream()
+                    Stream.Read(New Byte(4095) {}, 0, 4096)
+                    Dim Reply As Byte() = Text.Encoding.ASCII.GetBytes(
+                        "HTTP/1.1 200 OK" & vbCrLf & "Transfer-Encoding: chunked" & vbCrLf & vbCrLf & "4" & vbCrLf & "mms:" & vbCrLf)
+                    Stream.Write(Reply, 0, Reply.Length)
+                End Using
+            End Sub)
+        Try
+            Through("http://127.0.0.1:" & CType(Listener.LocalEndpoint, IPEndPoint).Port, Action)
+        Finally
+            Listener.Stop()
+        End Try
+    End Sub
+
+    Private Sub Through(ByVal ProxyAddress As String, ByVal Action As Action)
         Dim Proxy As IWebProxy = WebRequest.DefaultWebProxy
-        WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9")
+        WebRequest.DefaultWebProxy = New WebProxy(ProxyAddress)
         Try
             Action()
         Finally
