@@ -1,12 +1,10 @@
 Imports Microsoft.VisualBasic
 Imports System
 Imports System.IO
-Imports System.Globalization
 
 Public Class FileTimeStamp
     Private FilePath As String
     Public StampDate As Date
-    Private Culture As CultureInfo = New CultureInfo("en-US", True)
 
     Public Sub New(ByVal FilePath As String)
         ' The stamp is kept in a file at the given path plus ".ts".
@@ -15,9 +13,9 @@ Public Class FileTimeStamp
         Try
             'See if the file exists.
             Dim Reader As New StreamReader(Me.FilePath)
-            Dim DateTime As String = Reader.ReadLine()
+            Dim StampText As String = Reader.ReadLine()
             Reader.Close()
-            StampDate = ParseDate(DateTime)
+            StampDate = ParseDate(StampText)
         Catch e As Exception
         End Try
     End Sub

@@ -1,8 +1,6 @@
-Imports Microsoft.VisualBasic.FileIO.FileSystem
 Imports System.Xml
 Imports System.IO
 Imports System.Net
-Imports System.Globalization
 Imports System.Reflection
 Module MainModule
 
@@ -32,8 +30,8 @@ Module MainModule
 
         Dim URLPath As String
         Dim BaseURL As String
-        Dim FileStream As Stream
-        Dim FileStreamReader As StreamReader
+        Dim ResponseStream As Stream
+        Dim StreamReader As StreamReader
         Dim HttpWebRequest As WebRequest
         Dim HttpWebResponse As HttpWebResponse = Nothing
 
@@ -50,11 +48,11 @@ Module MainModule
 
             Try
                 HttpWebResponse = DirectCast(HttpWebRequest.GetResponse(), HttpWebResponse)
-                FileStream = HttpWebResponse.GetResponseStream()
-                FileStreamReader = New StreamReader(FileStream)
-                Channel.Url = FileStreamReader.ReadToEnd
-                FileStreamReader.Close()
-                FileStream.Close()
+                ResponseStream = HttpWebResponse.GetResponseStream()
+                StreamReader = New StreamReader(ResponseStream)
+                Channel.Url = StreamReader.ReadToEnd
+                StreamReader.Close()
+                ResponseStream.Close()
                 HttpWebResponse.Close()
 
             Finally
@@ -92,40 +90,40 @@ Module MainModule
     End Sub
     Public Sub UpdateFile(ByVal URL As String, ByVal FilePath As String, ByRef LastModifiedDate As Date)
 
-        Dim ExistingFile As Boolean = False
+        Dim UpdateNeeded As Boolean = False
 
         Dim FileInfo As FileInfo = New FileInfo(FilePath)
         Dim FileTimeStamp As FileTimeStamp = New FileTimeStamp(FilePath)
 
         If Not FileInfo.Exists Then
-            ExistingFile = True
-        ElseIf CDate(LastModifiedDate) = Nothing Then
-            ExistingFile = True
-        ElseIf CDate(LastModifiedDate) > CDate(FileTimeStamp.StampDate) Then
-            ExistingFile = True
+            UpdateNeeded = True
+        ElseIf LastModifiedDate = Nothing Then
+            UpdateNeeded = True
+        ElseIf LastModifiedDate > FileTimeStamp.StampDate Then
+            UpdateNeeded = True
         End If
-        If ExistingFile Then
+        If UpdateNeeded Then
             Try
                 Dim HttpWebRequest As WebRequest = WebRequest.Create(URL)
                 HttpWebRequest.Credentials = CredentialCache.DefaultCredentials
                 Using HttpWebResponse As HttpWebResponse = DirectCast(HttpWebRequest.GetResponse(), HttpWebResponse)
                     InternetStatus = HttpWebResponse.StatusDescription
 
-                    If Not CDate(LastModifiedDate) = Nothing Or CDate(HttpWebResponse.LastModified) > CDate(FileTimeStamp.StampDate) Then
+                    If Not LastModifiedDate = Nothing Or HttpWebResponse.LastModified > FileTimeStamp.StampDate Then
 
-                        Using FileStream As Stream = HttpWebResponse.GetResponseStream(), StreamReader As FileStream = FileInfo.Create
+                        Using ResponseStream As Stream = HttpWebResponse.GetResponseStream(), FileStream As FileStream = FileInfo.Create
                             Const ChunkSize As Integer = 1024
                             Dim Buffer(ChunkSize) As Byte
                             Do
-                                Dim ByteCount As Integer = FileStream.Read(Buffer, 0, ChunkSize)
+                                Dim ByteCount As Integer = ResponseStream.Read(Buffer, 0, ChunkSize)
                                 If ByteCount = 0 Then Exit Do
-                                StreamReader.Write(Buffer, 0, ByteCount)
+                                FileStream.Write(Buffer, 0, ByteCount)
                                 Application.DoEvents()
                             Loop
-                            StreamReader.Close()
                             FileStream.Close()
+                            ResponseStream.Close()
                         End Using
-                        If CDate(LastModifiedDate) <> Nothing Then
+                        If LastModifiedDate <> Nothing Then
                             FileTimeStamp.Modify(LastModifiedDate)
                         Else
                             FileTimeStamp.Modify(HttpWebResponse.LastModified)
@@ -236,7 +234,6 @@ Module MainModule
         Dim Country As Country
         Dim Channel As Channel
 
-        Dim CultureInfo As CultureInfo
         Dim CountryNumber As Integer
         Dim ChannelNumber As Integer
 
@@ -252,7 +249,6 @@ Module MainModule
 
             ContentPath = ContentDirectoryPath & "Content.xml"
             Try
-                CultureInfo = New CultureInfo("en-US", True)
                 StreamReader = New StreamReader(ContentPath)
                 XmlTextReader = New XmlTextReader(StreamReader)
                 XmlTextReader.WhitespaceHandling = WhitespaceHandling.None
@@ -272,7 +268,7 @@ Module MainModule
                     XmlTextReader.Read()
 
                     If XmlTextReader.Name <> "lastModifiedDate" Then
-                        Country.LastModifiedDate = (ParseDate(XmlTextReader.Value))
+                        Country.LastModifiedDate = ParseDate(XmlTextReader.Value)
                         XmlTextReader.Read()
                     End If
 
@@ -293,7 +289,7 @@ Module MainModule
                         XmlTextReader.Read()
 
                         If XmlTextReader.Name <> "lastModifiedDate" Then
-                            Channel.LastModifiedDate = (ParseDate(XmlTextReader.Value))
+                            Channel.LastModifiedDate = ParseDate(XmlTextReader.Value)
                             XmlTextReader.Read()
                         End If
 
