@@ -244,7 +244,7 @@ Public Class ChannelForm
 
         '//If form size changes then so should the button sizes
         Dim ButtonHeight As Integer
-        Dim ch As Integer
+        Dim Cell As Integer
         Dim ButtonWidth As Integer
         Dim ArtworkPath As String
         Dim row As Integer
@@ -269,7 +269,7 @@ Public Class ChannelForm
         ' at x=80, y=0.
         y = Me.Height - GridSize
 
-        ch = 1
+        Cell = 1
         For row = 1 To 4
 
             x = Me.Width - GridSize
@@ -277,9 +277,9 @@ Public Class ChannelForm
 
                 '//Grid picture = row plus column
                 Dim PictureBox As PictureBox = Nothing
-                ' Cells fill row by row and the bottom row is Exit, channel 10, Back, so ch values
-                ' 10 to 12 are not channel numbers.
-                Select Case ch
+                ' Cells fill row by row and the bottom row is Exit, channel 10, Back, so cells 10 to
+                ' 12 are not channel numbers.
+                Select Case Cell
                     Case 1
                         PictureBox = PictureBox1
                     Case 2
@@ -312,7 +312,7 @@ Public Class ChannelForm
                     PictureBox.Size = New Size(ButtonWidth, ButtonHeight)
                 End If
                 x += ButtonWidth
-                ch += 1
+                Cell += 1
 
             Next
 

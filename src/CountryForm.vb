@@ -66,67 +66,67 @@ Public Class CountryForm
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         ' The pressed image is shown while the button is held, and the MouseUp handler puts back
         ' the released image. Both come from the arrays filled in Load.
-        PictureBox1.Image() = DownImageArray(1)
+        PictureBox1.Image = DownImageArray(1)
     End Sub
 
     Private Sub PictureBox1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseUp
-        PictureBox1.Image() = UpImageArray(1)
+        PictureBox1.Image = UpImageArray(1)
     End Sub
 
     Private Sub PictureBox5_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseDown
-        PictureBox5.Image() = DownImageArray(5)
+        PictureBox5.Image = DownImageArray(5)
     End Sub
 
     Private Sub PictureBox5_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox5.MouseUp
-        PictureBox5.Image() = UpImageArray(5)
+        PictureBox5.Image = UpImageArray(5)
     End Sub
 
     Private Sub PictureBox2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseDown
-        PictureBox2.Image() = DownImageArray(2)
+        PictureBox2.Image = DownImageArray(2)
     End Sub
 
     Private Sub PictureBox2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox2.MouseUp
-        PictureBox2.Image() = UpImageArray(2)
+        PictureBox2.Image = UpImageArray(2)
     End Sub
 
     Private Sub PictureBox3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseDown
-        PictureBox3.Image() = DownImageArray(3)
+        PictureBox3.Image = DownImageArray(3)
     End Sub
 
     Private Sub PictureBox3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox3.MouseUp
-        PictureBox3.Image() = UpImageArray(3)
+        PictureBox3.Image = UpImageArray(3)
     End Sub
 
     Private Sub PictureBox4_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseDown
-        PictureBox4.Image() = DownImageArray(4)
+        PictureBox4.Image = DownImageArray(4)
     End Sub
 
     Private Sub PictureBox4_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox4.MouseUp
-        PictureBox4.Image() = UpImageArray(4)
+        PictureBox4.Image = UpImageArray(4)
     End Sub
 
     Private Sub PictureBox6_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox6.MouseDown
-        PictureBox6.Image() = DownImageArray(6)
+        PictureBox6.Image = DownImageArray(6)
     End Sub
 
     Private Sub PictureBox6_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox6.MouseUp
-        PictureBox6.Image() = UpImageArray(6)
+        PictureBox6.Image = UpImageArray(6)
     End Sub
 
     Private Sub PictureBox7_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox7.MouseDown
-        PictureBox7.Image() = DownImageArray(7)
+        PictureBox7.Image = DownImageArray(7)
     End Sub
 
     Private Sub PictureBox7_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox7.MouseUp
-        PictureBox7.Image() = UpImageArray(7)
+        PictureBox7.Image = UpImageArray(7)
     End Sub
 
     Private Sub PictureBox8_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox8.MouseDown
-        PictureBox8.Image() = DownImageArray(8)
+        PictureBox8.Image = DownImageArray(8)
     End Sub
 
     Private Sub PictureBox8_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox8.MouseUp
-        PictureBox8.Image() = UpImageArray(8)
+        PictureBox8.Image = UpImageArray(8)
     End Sub
 
     '
@@ -150,19 +150,19 @@ Public Class CountryForm
     End Sub
 
     Private Sub PictureBox9_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox9.MouseDown
-        PictureBox9.Image() = DownImageArray(9)
+        PictureBox9.Image = DownImageArray(9)
     End Sub
 
     Private Sub PictureBox9_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox9.MouseUp
-        PictureBox9.Image() = UpImageArray(9)
+        PictureBox9.Image = UpImageArray(9)
     End Sub
 
     Private Sub PictureBox10_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseDown
-        PictureBox10.Image() = DownImageArray(10)
+        PictureBox10.Image = DownImageArray(10)
     End Sub
 
     Private Sub PictureBox10_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox10.MouseUp
-        PictureBox10.Image() = UpImageArray(10)
+        PictureBox10.Image = UpImageArray(10)
     End Sub
 
     Private Sub ExitPictureBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitPictureBox.Click
@@ -205,7 +205,7 @@ Public Class CountryForm
     Private Sub CountryForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim CountryNumber As Integer
         Dim Filename As String
-        Dim FileMain As String
+        Dim ArtworkPath As String
         Dim PictureBox As PictureBox
 
         ' The wait cursor covers the loading of 24 bitmaps below. It is reset at the end of Load.
@@ -215,14 +215,14 @@ Public Class CountryForm
         ' Back and exit image
         '
 
-        FileMain = ArtworkDirectoryPath & "Grid\" & "Grid" & "."
+        ArtworkPath = ArtworkDirectoryPath & "Grid\" & "Grid" & "."
 
-        ExitButtonUpImage = LoadBitmap(FileMain & "ExitButtonUp.jpg")
-        ExitButtonDownImage = LoadBitmap(FileMain & "ExitButtonDown.jpg")
+        ExitButtonUpImage = LoadBitmap(ArtworkPath & "ExitButtonUp.jpg")
+        ExitButtonDownImage = LoadBitmap(ArtworkPath & "ExitButtonDown.jpg")
         ExitPictureBox.Image = ExitButtonUpImage
 
-        BackButtonUpImage = LoadBitmap(FileMain & "BackButtonUp.jpg")
-        BackButtonDownImage = LoadBitmap(FileMain & "BackButtonDown.jpg")
+        BackButtonUpImage = LoadBitmap(ArtworkPath & "BackButtonUp.jpg")
+        BackButtonDownImage = LoadBitmap(ArtworkPath & "BackButtonDown.jpg")
         BackPictureBox.Image = BackButtonUpImage
 
         For CountryNumber = 1 To 10
@@ -270,7 +270,7 @@ Public Class CountryForm
                     PictureBox = PictureBox10
             End Select
             If Not (IsNothing(PictureBox)) Then
-                PictureBox.Image() = UpImageArray(CountryNumber)
+                PictureBox.Image = UpImageArray(CountryNumber)
             End If
 
         Next CountryNumber
@@ -375,15 +375,15 @@ Public Class CountryForm
             LogoPictureBox.Image = LoadBitmap(Filename & "Logo.jpg")
             DisposeImages(OldImages)
             LogoPictureBox.Show()
-            LogoPictureBox.Width = CInt(Me.Width - Me.Height)
-            LogoPictureBox.Height = CInt(Me.Height)
+            LogoPictureBox.Width = Me.Width - Me.Height
+            LogoPictureBox.Height = Me.Height
         ElseIf Me.Height > Me.Width Then
             Filename = Filename & "240X320" & "."
             LogoPictureBox.Image = LoadBitmap(Filename & "Logo.jpg")
             DisposeImages(OldImages)
             LogoPictureBox.Show()
-            LogoPictureBox.Width = CInt(Me.Width)
-            LogoPictureBox.Height = CInt(Me.Height - Me.Width)
+            LogoPictureBox.Width = Me.Width
+            LogoPictureBox.Height = Me.Height - Me.Width
         Else
             ' A square screen leaves no strip for the logo.
             LogoPictureBox.Hide()

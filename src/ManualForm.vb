@@ -2,7 +2,7 @@ Public Class ManualForm
 
     Private BackButtonUpImage As System.Drawing.Image = Nothing
     Private BackButtonDownImage As System.Drawing.Image = Nothing
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackPictureBox.Click
+    Private Sub BackPictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackPictureBox.Click
 
         Application.DoEvents()
         ButtonSoundPlay()
@@ -28,12 +28,12 @@ Public Class ManualForm
         Filepath = ArtworkDirectoryPath & "Manual\" & "Manual."
         If Me.Width > Me.Height Then
             Filepath &= "320X240"
-            TextBox.Width = CType(Me.Width - BackPictureBox.Width, Integer)
-            TextBox.Height = CType(Me.Height, Integer)
+            TextBox.Width = Me.Width - BackPictureBox.Width
+            TextBox.Height = Me.Height
         ElseIf Me.Height > Me.Width Then
             Filepath &= "240X320"
-            TextBox.Width = CType(Me.Width, Integer)
-            TextBox.Height = CType(Me.Height - BackPictureBox.Height, Integer)
+            TextBox.Width = Me.Width
+            TextBox.Height = Me.Height - BackPictureBox.Height
         Else
             Select Case Me.Height
                 Case 240
@@ -41,8 +41,8 @@ Public Class ManualForm
                 Case Else
                     Filepath &= "320X320"
             End Select
-            TextBox.Width = CType(Me.Width, Integer)
-            TextBox.Height = CType(Me.Height - BackPictureBox.Height, Integer)
+            TextBox.Width = Me.Width
+            TextBox.Height = Me.Height - BackPictureBox.Height
         End If
         Filepath &= "."
 
@@ -54,10 +54,10 @@ Public Class ManualForm
         BackPictureBox.Image = BackButtonUpImage
         DisposeImages(OldImages)
 
-        BackgroundPictureBox.Width = CType(Me.Width, Integer)
-        BackgroundPictureBox.Height = CType(Me.Height, Integer)
+        BackgroundPictureBox.Width = Me.Width
+        BackgroundPictureBox.Height = Me.Height
 
-        BackPictureBox.Location = New Point(CType(Me.Width - BackPictureBox.Width, Integer), CType(Me.Height - BackPictureBox.Height, Integer))
+        BackPictureBox.Location = New Point(Me.Width - BackPictureBox.Width, Me.Height - BackPictureBox.Height)
 
     End Sub
 End Class

@@ -198,7 +198,7 @@ Public Class PlayForm
 
         Rectangle = StatusLabel.Bounds
         ' Centre the rectangle on the label and set it to the text width
-        Rectangle.Offset(CInt(CSng(Rectangle.Width - TextWidth) / 2.0F), 0)
+        Rectangle.Offset(CInt((Rectangle.Width - TextWidth) / 2.0F), 0)
         Rectangle.Width = CInt(TextWidth)
 
         ' Draw the text
