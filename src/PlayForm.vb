@@ -247,7 +247,3 @@ Public Class PlayForm
     End Sub
 
 End Class
-
-Public Class TransparentLabel
-
-End Class
