@@ -53,7 +53,6 @@ Module MainModule
                 Channel.Url = StreamReader.ReadToEnd
                 StreamReader.Close()
                 ResponseStream.Close()
-                HttpWebResponse.Close()
 
             Finally
                 If Not IsNothing(HttpWebResponse) Then HttpWebResponse.Close()
@@ -120,8 +119,6 @@ Module MainModule
                                 FileStream.Write(Buffer, 0, ByteCount)
                                 Application.DoEvents()
                             Loop
-                            FileStream.Close()
-                            ResponseStream.Close()
                         End Using
                         If LastModifiedDate <> Nothing Then
                             FileTimeStamp.Modify(LastModifiedDate)
@@ -130,7 +127,6 @@ Module MainModule
                         End If
 
                     End If
-                    HttpWebResponse.Close()
                 End Using
 
             Catch ex As Exception
